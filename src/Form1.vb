@@ -79,6 +79,8 @@ Public Class Form1
         MousePosY = MousePosition.Y
         Cursor.Hide()
         PictureBoxinter.Visible = True
+        ' The loops below keep Load from returning, so the form is shown here.
+        Me.Show()
         o = 0
         Do Until o = 100
             ' Form.Opacity clamps values above 1, so the welcome picture is fully opaque from o =
@@ -95,14 +97,23 @@ Public Class Form1
             o = o - 1
         Loop
         PictureBoxinter.Visible = False
-        ' This loop has no exit. Only the mouse-move handlers end the program. An empty slot is
-        ' skipped, but its box is still shown and hidden.
+        ' This loop has no exit. Only the mouse-move handlers end the program. An empty slot, or one
+        ' whose file can't be loaded, is skipped, but its box is still shown and hidden. DoEvents
+        ' here keeps the handlers running when no file can be loaded.
         Do
+            Application.DoEvents()
             PictureBox1.Visible = True
             If sSetup.gazou1 <> "" Then
-                ' The file is loaded again on every pass. A missing or unreadable path throws
-                ' here, and this method does not catch it.
-                PictureBox1.Image = System.Drawing.Image.FromFile(sSetup.gazou1)
+                ' The file is loaded again on every pass, and the last pass's image is released
+                ' first. A file that is gone or can't be read leaves the box empty.
+                If Not PictureBox1.Image Is Nothing Then PictureBox1.Image.Dispose()
+                Try
+                    PictureBox1.Image = System.Drawing.Image.FromFile(sSetup.gazou1)
+                Catch
+                    PictureBox1.Image = Nothing
+                End Try
+            End If
+            If Not PictureBox1.Image Is Nothing Then
                 o = 0
                 Do Until o = 230
                     ' Full opacity is reached at o = 200 (0.005 × 200). Steps 200 to 229 hold the
@@ -120,7 +131,14 @@ Public Class Form1
             PictureBox1.Visible = False
             PictureBox2.Visible = True
             If sSetup.gazou2 <> "" Then
-                PictureBox2.Image = System.Drawing.Image.FromFile(sSetup.gazou2)
+                If Not PictureBox2.Image Is Nothing Then PictureBox2.Image.Dispose()
+                Try
+                    PictureBox2.Image = System.Drawing.Image.FromFile(sSetup.gazou2)
+                Catch
+                    PictureBox2.Image = Nothing
+                End Try
+            End If
+            If Not PictureBox2.Image Is Nothing Then
                 o = 0
                 Do Until o = 230
                     Me.Opacity = 0.005 * o
@@ -136,7 +154,14 @@ Public Class Form1
             PictureBox2.Visible = False
             PictureBox3.Visible = True
             If sSetup.gazou3 <> "" Then
-                PictureBox3.Image = System.Drawing.Image.FromFile(sSetup.gazou3)
+                If Not PictureBox3.Image Is Nothing Then PictureBox3.Image.Dispose()
+                Try
+                    PictureBox3.Image = System.Drawing.Image.FromFile(sSetup.gazou3)
+                Catch
+                    PictureBox3.Image = Nothing
+                End Try
+            End If
+            If Not PictureBox3.Image Is Nothing Then
                 o = 0
                 Do Until o = 230
                     Me.Opacity = 0.005 * o
@@ -152,7 +177,14 @@ Public Class Form1
             PictureBox3.Visible = False
             PictureBox4.Visible = True
             If sSetup.gazou4 <> "" Then
-                PictureBox4.Image = System.Drawing.Image.FromFile(sSetup.gazou4)
+                If Not PictureBox4.Image Is Nothing Then PictureBox4.Image.Dispose()
+                Try
+                    PictureBox4.Image = System.Drawing.Image.FromFile(sSetup.gazou4)
+                Catch
+                    PictureBox4.Image = Nothing
+                End Try
+            End If
+            If Not PictureBox4.Image Is Nothing Then
                 o = 0
                 Do Until o = 230
                     Me.Opacity = 0.005 * o
@@ -168,7 +200,14 @@ Public Class Form1
             PictureBox4.Visible = False
             PictureBox5.Visible = True
             If sSetup.gazou5 <> "" Then
-                PictureBox5.Image = System.Drawing.Image.FromFile(sSetup.gazou5)
+                If Not PictureBox5.Image Is Nothing Then PictureBox5.Image.Dispose()
+                Try
+                    PictureBox5.Image = System.Drawing.Image.FromFile(sSetup.gazou5)
+                Catch
+                    PictureBox5.Image = Nothing
+                End Try
+            End If
+            If Not PictureBox5.Image Is Nothing Then
                 o = 0
                 Do Until o = 230
                     Me.Opacity = 0.005 * o

@@ -94,7 +94,8 @@ Public Class ProgramTests
         Dim red = Path.Combine(Folder, "red.png"), blue = Path.Combine(Folder, "blue.png")
         Tool("convert", "-size 8x8 xc:red " & red)
         Tool("convert", "-size 8x8 xc:blue " & blue)
-        System.IO.File.WriteAllText(Ini, "[IMAGE]" & vbLf & "gazou1=" & red & vbLf & "gazou2=" & vbLf & "gazou3=" & blue & vbLf)
+        ' gazou2 names a file that is gone: it is skipped. gazou4 and gazou5 are empty.
+        System.IO.File.WriteAllText(Ini, "[IMAGE]" & vbLf & "gazou1=" & red & vbLf & "gazou2=" & Path.Combine(Folder, "gone.png") & vbLf & "gazou3=" & blue & vbLf)
         Start("/s")
         Dim window = WindowTitled("SOKUSEKI")
         Assert.True(Shows(window, "srgb(255,0,0)"))
