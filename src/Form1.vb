@@ -68,8 +68,8 @@ Public Class Form1
         If InStr(System.Environment.CommandLine, "/p") > 0 Then
             End
         End If
-        ' Without this check the endless loop below would find no image to fade, never call
-        ' DoEvents, and never see the mouse move that ends it.
+        ' Without this check the endless loop below would find no image to fade and would show
+        ' nothing until the mouse moves.
         If sSetup.gazou1 = "" And sSetup.gazou2 = "" And sSetup.gazou3 = "" And sSetup.gazou4 = "" And sSetup.gazou5 = "" Then
             MessageBox.Show("画像が選択されていません", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End
