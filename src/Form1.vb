@@ -10,7 +10,7 @@ Public Class Form1
 
     Dim MousePosX As Integer
     Dim MousePosY As Integer
-    Dim o As Integer
+    Dim fadeStep As Integer
     Dim iniFileName As String
 
     Declare Auto Function GetPrivateProfileString Lib "KERNEL32.DLL" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
@@ -81,20 +81,20 @@ Public Class Form1
         PictureBoxinter.Visible = True
         ' The loops below keep Load from returning, so the form is shown here.
         Me.Show()
-        o = 0
-        Do Until o = 100
-            ' Form.Opacity clamps values above 1, so the welcome picture is fully opaque from o =
-            ' 20 (0.05 × 20) through o = 99. It then fades down from 4.95 (clamped to 1).
-            Me.Opacity = 0.05 * o
+        fadeStep = 0
+        Do Until fadeStep = 100
+            ' Form.Opacity clamps values above 1, so the welcome picture is fully opaque from
+            ' fadeStep = 20 (0.05 × 20) through 99. It then fades down from 4.95 (clamped to 1).
+            Me.Opacity = 0.05 * fadeStep
             ' DoEvents lets the picture repaint and the mouse-move handlers run during the fade.
             ' Without a timer, fade speed depends on how fast the machine runs the loop.
             Application.DoEvents()
-            o = o + 1
+            fadeStep = fadeStep + 1
         Loop
-        Do Until o = 0
-            Me.Opacity = 0.05 * o
+        Do Until fadeStep = 0
+            Me.Opacity = 0.05 * fadeStep
             Application.DoEvents()
-            o = o - 1
+            fadeStep = fadeStep - 1
         Loop
         PictureBoxinter.Visible = False
         ' This loop has no exit. Only the mouse-move handlers end the program. An empty slot, or one
@@ -114,18 +114,18 @@ Public Class Form1
                 End Try
             End If
             If Not PictureBox1.Image Is Nothing Then
-                o = 0
-                Do Until o = 230
-                    ' Full opacity is reached at o = 200 (0.005 × 200). Steps 200 to 229 hold the
-                    ' image before the fade-out starts from 230.
-                    Me.Opacity = 0.005 * o
+                fadeStep = 0
+                Do Until fadeStep = 230
+                    ' Full opacity is reached at fadeStep = 200 (0.005 × 200). Steps 200 to 229
+                    ' hold the image before the fade-out starts from 230.
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o + 1
+                    fadeStep = fadeStep + 1
                 Loop
-                Do Until o = 0
-                    Me.Opacity = 0.005 * o
+                Do Until fadeStep = 0
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o - 1
+                    fadeStep = fadeStep - 1
                 Loop
             End If
             PictureBox1.Visible = False
@@ -139,16 +139,16 @@ Public Class Form1
                 End Try
             End If
             If Not PictureBox2.Image Is Nothing Then
-                o = 0
-                Do Until o = 230
-                    Me.Opacity = 0.005 * o
+                fadeStep = 0
+                Do Until fadeStep = 230
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o + 1
+                    fadeStep = fadeStep + 1
                 Loop
-                Do Until o = 0
-                    Me.Opacity = 0.005 * o
+                Do Until fadeStep = 0
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o - 1
+                    fadeStep = fadeStep - 1
                 Loop
             End If
             PictureBox2.Visible = False
@@ -162,16 +162,16 @@ Public Class Form1
                 End Try
             End If
             If Not PictureBox3.Image Is Nothing Then
-                o = 0
-                Do Until o = 230
-                    Me.Opacity = 0.005 * o
+                fadeStep = 0
+                Do Until fadeStep = 230
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o + 1
+                    fadeStep = fadeStep + 1
                 Loop
-                Do Until o = 0
-                    Me.Opacity = 0.005 * o
+                Do Until fadeStep = 0
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o - 1
+                    fadeStep = fadeStep - 1
                 Loop
             End If
             PictureBox3.Visible = False
@@ -185,16 +185,16 @@ Public Class Form1
                 End Try
             End If
             If Not PictureBox4.Image Is Nothing Then
-                o = 0
-                Do Until o = 230
-                    Me.Opacity = 0.005 * o
+                fadeStep = 0
+                Do Until fadeStep = 230
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o + 1
+                    fadeStep = fadeStep + 1
                 Loop
-                Do Until o = 0
-                    Me.Opacity = 0.005 * o
+                Do Until fadeStep = 0
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o - 1
+                    fadeStep = fadeStep - 1
                 Loop
             End If
             PictureBox4.Visible = False
@@ -208,16 +208,16 @@ Public Class Form1
                 End Try
             End If
             If Not PictureBox5.Image Is Nothing Then
-                o = 0
-                Do Until o = 230
-                    Me.Opacity = 0.005 * o
+                fadeStep = 0
+                Do Until fadeStep = 230
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o + 1
+                    fadeStep = fadeStep + 1
                 Loop
-                Do Until o = 0
-                    Me.Opacity = 0.005 * o
+                Do Until fadeStep = 0
+                    Me.Opacity = 0.005 * fadeStep
                     Application.DoEvents()
-                    o = o - 1
+                    fadeStep = fadeStep - 1
                 Loop
             End If
             PictureBox5.Visible = False
