@@ -18,7 +18,6 @@ Public Class Form1
     Declare Auto Function GetPrivateProfileInt Lib "KERNEL32.DLL" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFileName As String) As Integer
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim r As Integer
         Dim sSetup As New Form2
         Dim sIniFilePath As String
 
@@ -35,15 +34,15 @@ Public Class Form1
         ' read and longer paths come back cut short.
         stb.Capacity = 256
         ' A missing file or key gives the empty default, which counts as an empty slot.
-        r = GetPrivateProfileString("IMAGE", "gazou1", "", stb, stb.Capacity, iniFileName)
+        GetPrivateProfileString("IMAGE", "gazou1", "", stb, stb.Capacity, iniFileName)
         sSetup.gazou1 = stb.ToString
-        r = GetPrivateProfileString("IMAGE", "gazou2", "", stb, stb.Capacity, iniFileName)
+        GetPrivateProfileString("IMAGE", "gazou2", "", stb, stb.Capacity, iniFileName)
         sSetup.gazou2 = stb.ToString
-        r = GetPrivateProfileString("IMAGE", "gazou3", "", stb, stb.Capacity, iniFileName)
+        GetPrivateProfileString("IMAGE", "gazou3", "", stb, stb.Capacity, iniFileName)
         sSetup.gazou3 = stb.ToString
-        r = GetPrivateProfileString("IMAGE", "gazou4", "", stb, stb.Capacity, iniFileName)
+        GetPrivateProfileString("IMAGE", "gazou4", "", stb, stb.Capacity, iniFileName)
         sSetup.gazou4 = stb.ToString
-        r = GetPrivateProfileString("IMAGE", "gazou5", "", stb, stb.Capacity, iniFileName)
+        GetPrivateProfileString("IMAGE", "gazou5", "", stb, stb.Capacity, iniFileName)
         sSetup.gazou5 = stb.ToString
 
         ' The whole command line is searched, so "/c" anywhere in it opens the settings dialog.
@@ -55,11 +54,11 @@ Public Class Form1
 
             ' On cancel the settings file is left as it was.
             If sSetup.OKClicked Then
-                r = WritePrivateProfileString("IMAGE", "gazou1", sSetup.gazou1, iniFileName)
-                r = WritePrivateProfileString("IMAGE", "gazou2", sSetup.gazou2, iniFileName)
-                r = WritePrivateProfileString("IMAGE", "gazou3", sSetup.gazou3, iniFileName)
-                r = WritePrivateProfileString("IMAGE", "gazou4", sSetup.gazou4, iniFileName)
-                r = WritePrivateProfileString("IMAGE", "gazou5", sSetup.gazou5, iniFileName)
+                WritePrivateProfileString("IMAGE", "gazou1", sSetup.gazou1, iniFileName)
+                WritePrivateProfileString("IMAGE", "gazou2", sSetup.gazou2, iniFileName)
+                WritePrivateProfileString("IMAGE", "gazou3", sSetup.gazou3, iniFileName)
+                WritePrivateProfileString("IMAGE", "gazou4", sSetup.gazou4, iniFileName)
+                WritePrivateProfileString("IMAGE", "gazou5", sSetup.gazou5, iniFileName)
             End If
             End
         End If 'Show Configuration Dialog
